@@ -341,14 +341,16 @@ Public Class Form1
 
     ''' <summary>
     ''' The file holds "stage,score", for example "4,2". A missing file does nothing. A malformed
-    ''' file throws in Integer.Parse, the error is swallowed, and no message is shown.
+    ''' file throws in Integer.Parse before stage or score changes, the error is swallowed, and no
+    ''' message is shown.
     ''' </summary>
     Private Sub LoadGame()
         Try
             If File.Exists(saveFile) Then
                 Dim data = File.ReadAllText(saveFile).Split(","c)
-                stage = Integer.Parse(data(0))
+                Dim savedStage = Integer.Parse(data(0))
                 score = Integer.Parse(data(1))
+                stage = savedStage
                 UpdateScore()
                 ' Only the background image follows the loaded stage. Label1 and the button
                 ' captions keep whatever they showed before.

@@ -226,7 +226,7 @@ Public Class GameTests
         Click("Button1")
         File.Delete(GameFile("savegame.txt"))
         Assert.Empty(Click("ButtonLoad"))
-        File.WriteAllText(GameFile("savegame.txt"), "four,2")
+        File.WriteAllText(GameFile("savegame.txt"), "3,x")
         Assert.Empty(Click("ButtonLoad"))
         Assert.Equal("Score: 0", Shown("LabelScore"))
         Assert.True(ShowsBackground("entrance"))
