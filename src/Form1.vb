@@ -352,8 +352,6 @@ Public Class Form1
                 score = Integer.Parse(data(1))
                 stage = savedStage
                 UpdateScore()
-                ' Only the background image follows the loaded stage. Label1 and the button
-                ' captions keep whatever they showed before.
                 ResumeStage()
                 MessageBox.Show("Game loaded successfully!", "📂 Load Game")
             End If
@@ -361,19 +359,57 @@ Public Class Form1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Puts back the screen that Button1_Click shows at the loaded stage: story text, captions,
+    ''' the choices on offer, progress and background.
+    ''' </summary>
     Private Sub ResumeStage()
+        Button2.Visible = stage >= 1 AndAlso stage <= 5
+        Button3.Visible = stage >= 1 AndAlso stage <= 4
         Select Case stage
+            Case 0
+                Label1.Text = "Welcome back, explorer! Ready to uncover the mystery again?"
+                Button1.Text = "Enter the Pyramid"
+                UpdateProgress(0)
+                UpdateBackground("intro.jpg")
             Case 1
+                Label1.Text = "You stand at the pyramid’s entrance. Which path will you take?"
+                Button1.Text = "Burial Chamber"
+                Button2.Text = "Secret Tunnel"
+                Button3.Text = "Climb to the Top"
+                UpdateProgress(10)
                 UpdateBackground("entrance.jpg")
             Case 2
+                Label1.Text = "You find an empty golden coffin! A note says, 'The treasures were taken by...' Who?"
+                Button1.Text = "Tomb Raiders"
+                Button2.Text = "Priests"
+                Button3.Text = "Aliens"
+                UpdateProgress(25)
                 UpdateBackground("chamber.jpg")
             Case 3
+                Label1.Text = "Correct! Tomb raiders took most treasures long ago. But some were hidden. Search again!"
+                Button1.Text = "Explore Hidden Chamber"
+                Button2.Text = "Return Outside"
+                Button3.Text = "Dig Beneath the Sand"
+                UpdateProgress(45)
                 UpdateBackground("hiddenchamber.jpg")
             Case 4
+                Label1.Text = "You found a sealed door. It has a riddle: 'I am guarded by stone, yet I move. What am I?'"
+                Button1.Text = "A Sphinx"
+                Button2.Text = "A Mummy"
+                Button3.Text = "A Rolling Boulder"
+                UpdateProgress(60)
                 UpdateBackground("door.jpg")
             Case 5
+                Label1.Text = "You solved the riddle! Behind the Sphinx lies a hidden vault."
+                Button1.Text = "Open the Vault"
+                Button2.Text = "Leave it Sealed"
+                UpdateProgress(80)
                 UpdateBackground("vault.jpg")
             Case 6
+                Label1.Text = "Inside, you find scrolls revealing the truth — the treasures were moved to protect them from raiders!"
+                Button1.Text = "View History Facts"
+                UpdateProgress(100)
                 UpdateBackground("treasure.jpg")
         End Select
     End Sub

@@ -216,6 +216,10 @@ Public Class GameTests
         Assert.Equal({"📂 Load Game: Game loaded successfully!"}, Click("ButtonLoad"))
         Assert.Equal("Score: 2", Shown("LabelScore"))
         Assert.True(ShowsBackground("door"))
+        Assert.Equal("You found a sealed door. It has a riddle: 'I am guarded by stone, yet I move. What am I?'", Shown("Label1"))
+        Assert.Equal("A Sphinx", Shown("Button1"))
+        Assert.True(game.Controls("Button3").Visible)
+        Assert.Equal(60, Progress())
         Click("Button1")
         Assert.Equal("5,3", Saved())
     End Sub
