@@ -319,8 +319,11 @@ Public Class Form1
 
 
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
-        AutoSave()
-        MessageBox.Show("Game saved!", "💾 Save Game")
+        If AutoSave() Then
+            MessageBox.Show("Game saved!", "💾 Save Game")
+        Else
+            MessageBox.Show("The game could not be saved!", "💾 Save Game")
+        End If
     End Sub
 
     Private Sub ButtonLoad_Click(sender As Object, e As EventArgs) Handles ButtonLoad.Click
@@ -329,15 +332,17 @@ Public Class Form1
 
     ''' <summary>
     ''' Only stage and score are written. The player name and achievements are not, and each call
-    ''' overwrites the last save.
+    ''' overwrites the last save. It returns False when the file could not be written.
     ''' </summary>
-    Private Sub AutoSave()
+    Private Function AutoSave() As Boolean
         Try
             Dim data As String = stage & "," & score
             File.WriteAllText(saveFile, data)
+            Return True
         Catch
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' The file holds "stage,score", for example "4,2". A missing file does nothing. A malformed
