@@ -163,6 +163,7 @@ Public Class Form1
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         If stage = 1 Then Label1.Text = "The tunnel collapses! You barely escape. Try another path."
         If stage = 2 Then Label1.Text = "Wrong! Priests guarded the tomb, but didn’t steal the treasures."
+        If stage = 3 Then Label1.Text = "You return outside, but the hidden treasures are still within. Search again!"
         If stage = 4 Then Label1.Text = "Wrong! The mummy guards, but doesn’t move."
         If stage = 5 Then Label1.Text = "You walk away, the secret remains buried forever."
         PlayWrongSound()
