@@ -145,6 +145,7 @@ Public Class Form1
             Case 6
                 Dim history As New HistoryFacts()
                 history.ShowDialog()
+                history.Dispose()
                 ' This must run before RestartGame, which sets score back to 0.
                 CheckHighScore()
                 ' One line is appended per finished run, so repeated names and scores pile up
@@ -189,6 +190,7 @@ Public Class Form1
     Private Sub ButtonHighScore_Click(sender As Object, e As EventArgs) Handles ButtonHighScore.Click
         Dim leaderboardForm As New LeaderboardForm()
         leaderboardForm.ShowDialog()
+        leaderboardForm.Dispose()
     End Sub
 
     Private Sub UpdateLeaderboard()
@@ -251,7 +253,9 @@ Public Class Form1
             Dim imagePath As String = Path.Combine(Application.StartupPath, "images", imageFile)
             ' If an image is missing, the previous background stays on screen.
             If File.Exists(imagePath) Then
+                Dim oldImage = Me.BackgroundImage
                 Me.BackgroundImage = Image.FromFile(imagePath)
+                oldImage?.Dispose()
                 Me.BackgroundImageLayout = ImageLayout.Stretch
             End If
         Catch

@@ -16,7 +16,12 @@ Public Class LeaderboardForm
     End Sub
 
     Private Sub LoadLeaderboard()
-        ' Clearing first makes a refresh replace the labels instead of adding to them.
+        ' Clearing first makes a refresh replace the labels instead of adding to them. The old
+        ' labels and their fonts are disposed, as Clear only removes them.
+        For Each oldLabel In Panel1.Controls.OfType(Of Label)().ToList()
+            oldLabel.Dispose()
+            oldLabel.Font.Dispose()
+        Next
         Panel1.Controls.Clear()
 
         If Not IO.File.Exists(leaderboardFile) Then
