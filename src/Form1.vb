@@ -245,7 +245,7 @@ Public Class Form1
     Private Sub UpdateProgress(value As Integer)
         ' The bar keeps its default maximum of 100, and a larger Value would throw, so values are
         ' capped there.
-        ProgressBar1.Value = Math.Min(value, 100)
+        ProgressBar1.Value = Math.Min(value, ProgressBar1.Maximum)
     End Sub
 
     Private Sub UpdateBackground(imageFile As String)
